@@ -196,8 +196,7 @@ Partial Public Class Entrada
 
     Private Sub PictureBox1_MouseHover(sender As Object, e As EventArgs) Handles PictureBox1.MouseHover
         If ingles = "SI" Then
-            ' This is a status hint only. Adding tips goes through the logo click, which is
-            ' handled elsewhere.
+            ' This is a status hint only. The logo click itself opens the add panel.
             Lestado.Text = "Click on the logo to add tips."
         Else
             Lestado.Text = "Pulse sobre el logo para añadir consejos."
@@ -217,7 +216,7 @@ Partial Public Class Entrada
         Tconsejo.Text = ""
     End Sub
 
-    Private Sub Banade_Click(sender As Object, e As EventArgs) Handles Banade.Click
+    Private Sub Banade_Click(sender As Object, e As EventArgs) Handles Banade.Click, PictureBox1.Click
         PanelAnadir.Visible = True
         ' BringToFront keeps the add panel above the tips list it overlaps.
         PanelAnadir.BringToFront()

@@ -64,14 +64,53 @@ Public Module Interfaz
         Return DirectCast(objeto.GetType().GetField("Control", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(objeto), Control)
     End Function
 
-    ''' <summary>The main form as the program's start builds it, shown; a new one for each test.</summary>
-    Public Function Principal() As Coronavirus.Entrada
+    ''' <summary>A file beside the program, as the program finds it (Application.StartupPath).</summary>
+    Public Function Programa(nombre As String) As String
+        Return IO.Path.Combine(Application.StartupPath, nombre)
+    End Function
+
+    ''' <summary>
+    ''' The main form as the program's start builds it, shown with the given first line of
+    ''' opciones.txt; each call starts from a new form and a fresh state.
+    ''' </summary>
+    Public Function Principal(Optional opciones As String = "ES;15;NO;NOWINDOW;MiniNO;100;FIN", Optional otras As String = "") As Coronavirus.Entrada
+        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(v) v IsNot puente).ToList()
+            f.Dispose()
+        Next
+        IO.File.WriteAllText(Programa("opciones.txt"), opciones & vbLf & otras)
+        Coronavirus.Module1.haentrado = 0
+        Coronavirus.Module1.tiempo = 0
+        Coronavirus.Module1.mostrado = 0
+        Coronavirus.Module1.contadorbloqueo = 0
+        Coronavirus.Module1.ingles = Nothing
         Dim forms = Coronavirus.My.MyProject.Forms
-        If forms.Entrada IsNot Nothing AndAlso forms.Entrada.Visible Then forms.Entrada.Dispose()
         forms.Entrada = Nothing
         Dim e = forms.Entrada
         e.Show()
         Esperar(50)
         Return e
+    End Function
+
+    ''' <summary>The first line of opciones.txt and the ones after it.</summary>
+    Public Function Opciones() As String()
+        Return IO.File.ReadAllLines(Programa("opciones.txt"))
+    End Function
+
+    ''' <summary>
+    ''' Answers the next message box with the given button, as the user would; returns the
+    ''' texts of the boxes answered.
+    ''' </summary>
+    Public Function Responder(respuesta As DialogResult) As List(Of String)
+        Dim textos As New List(Of String)
+        Dim reloj As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler reloj.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(v) v.GetType().Name = "MessageBoxForm").ToList()
+                                       textos.Add(f.Text)
+                                       f.DialogResult = respuesta
+                                       reloj.Stop()
+                                   Next
+                               End Sub
+        reloj.Start()
+        Return textos
     End Function
 End Module
