@@ -3,7 +3,7 @@ Public Class ModoPro
     Private Sub ModoPro_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             Me.BringToFront()
-            Dim imagenpro = Application.StartupPath + "\imagenpro.png"
+            Dim imagenpro = IO.Path.Combine(Application.StartupPath, "imagenpro.png")
             If IO.File.Exists(imagenpro) Then
                 ' Copying into a new Bitmap and disposing the loaded one releases imagenpro.png,
                 ' which Image.FromFile keeps locked; saving over it or deleting it later would
@@ -55,7 +55,7 @@ Public Class ModoPro
     Private Sub KryptonButton3_Click(sender As Object, e As EventArgs) Handles KryptonButton3.Click
         Try
             Dim imagenpro As String = ""
-            imagenpro = Application.StartupPath + "\imagenpro.png"
+            imagenpro = IO.Path.Combine(Application.StartupPath, "imagenpro.png")
             ' Always written as PNG under the same fixed name, whatever the source format,
             ' replacing any earlier image. With no image in PictureBox1, Save throws and the error
             ' message is shown.
@@ -85,7 +85,7 @@ Public Class ModoPro
 
     Private Sub KryptonButton4_Click(sender As Object, e As EventArgs) Handles KryptonButton4.Click
         Try
-            Dim imagenpro = Application.StartupPath + "\imagenpro.png"
+            Dim imagenpro = IO.Path.Combine(Application.StartupPath, "imagenpro.png")
             ' The preview is cleared even when no saved file exists, but the confirmation only
             ' appears when one was deleted.
             PictureBox1.Image = Nothing

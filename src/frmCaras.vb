@@ -253,7 +253,7 @@ Public Class frmCaras
             If pic_rostroV.Image IsNot Nothing Then
                 pic_rostroR.Image = pic_rostroV.Image
                 ' Staged name for the photo without a mask. It becomes cara0.bmp on the next load.
-                archivo = My.Application.Info.DirectoryPath & "\caras\" & "mascarillacara0.bmp"
+                archivo = IO.Path.Combine(My.Application.Info.DirectoryPath, "caras", "mascarillacara0.bmp")
                 'si extistia el archivo lo borra
                 If File.Exists(archivo) Then My.Computer.FileSystem.DeleteFile(archivo)
                 SaveImageCopy(archivo, pic_rostroR.Image)
@@ -287,7 +287,7 @@ Public Class frmCaras
             If pic_rostroV.Image IsNot Nothing Then
                 pic_rostroR.Image = pic_rostroV.Image
                 ' Staged name for the photo with a mask. It becomes cara1.bmp on the next load.
-                archivo = My.Application.Info.DirectoryPath & "\caras\" & "mascarillacara1.bmp"
+                archivo = IO.Path.Combine(My.Application.Info.DirectoryPath, "caras", "mascarillacara1.bmp")
                 'si extistia el archivo lo borra
                 If File.Exists(archivo) Then My.Computer.FileSystem.DeleteFile(archivo)
                 SaveImageCopy(archivo, pic_rostroR.Image)

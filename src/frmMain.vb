@@ -30,7 +30,7 @@ Public Class frmMain
         If Entrada.Kreconocimiento.Checked = True And gTolerance < 4 Then
             ' Exact, case-sensitive match on the four result texts in both languages. Any other
             ' label text leaves the overlay open until the count passes 10.
-            If frmCaras.LConMascarilla.Text = "WITH mask" Or frmCaras.LConMascarilla.Text = "Con Mascarilla" Or frmCaras.LConMascarilla.Text = "SIN Mascarilla" Or frmCaras.LConMascarilla.Text = "WITHOUT mask" Then
+            If frmCaras.LConMascarilla.Text = "WITH mask" Or frmCaras.LConMascarilla.Text = "Con Mascarilla" Or frmCaras.LConMascarilla.Text = "SIN Mascarilla" Or frmCaras.LConMascarilla.Text = "WITHOUT Mask" Then
                 ' Closing does not end this handler; the steps below still run.
                 Me.Close()
                 Entrada.Timer1.Enabled = False
@@ -57,7 +57,7 @@ Public Class frmMain
                 mostrado = 0
                 tiempo = 0
                 ' Only the without-mask results warn. A with-mask result just closes.
-                If frmCaras.LConMascarilla.Text = "SIN Mascarilla" Or frmCaras.LConMascarilla.Text = "WITHOUT mask" Then
+                If frmCaras.LConMascarilla.Text = "SIN Mascarilla" Or frmCaras.LConMascarilla.Text = "WITHOUT Mask" Then
                     ' The face form is hidden before the modal warning, so it stays hidden while
                     ' the box waits.
                     frmCaras.Hide()
@@ -116,7 +116,7 @@ Public Class frmMain
         Dim imagenes As Object
         ' The second picture is optional and is read from imagenpro.png next to the executable.
         ' Without that file, ImagenPro is left untouched.
-        imagenes = Application.StartupPath & "\imagenpro.png"
+        imagenes = IO.Path.Combine(Application.StartupPath, "imagenpro.png")
         Dim ancho As Integer = Screen.PrimaryScreen.Bounds.Width
         Dim alto As Integer = Screen.PrimaryScreen.Bounds.Height
         Dim Fuente As New Font("Arial", 24, FontStyle.Bold)

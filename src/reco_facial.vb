@@ -17,7 +17,7 @@ Module reco_facial
 
 
     'Directorio donde almacenamos las caras
-    Public path_face As String = My.Application.Info.DirectoryPath & "\caras"
+    Public path_face As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "caras")
     'Imágenes de entrenamiento
     Public imagelist() As Image(Of Gray, Byte) = New Image(Of Gray, Byte)(0) {}
 
@@ -38,7 +38,7 @@ Module reco_facial
         Do While I <= 1
             If I >= 0 Then
                 'Cargamos la imagen
-                Dim img_cara As String = path_face & "\cara" & I & ".bmp"
+                Dim img_cara As String = IO.Path.Combine(path_face, "cara" & I & ".bmp")
                 ' New Bitmap throws when caraN.bmp is missing; nothing here catches it, and
                 ' faceReconize calls this outside its Try, so the exception reaches its caller.
                 Dim img As Bitmap = New Bitmap(img_cara)

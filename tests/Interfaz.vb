@@ -11,6 +11,7 @@ Imports System.Threading
 Public Module Interfaz
     Private ReadOnly listo As New ManualResetEvent(False)
     Private puente As Control
+    Private ReadOnly respuestas As New List(Of System.Windows.Forms.Timer)
 
     Public ReadOnly Property Carpeta As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c)
 
@@ -44,13 +45,19 @@ Public Module Interfaz
         fallo?.Throw()
     End Sub
 
-    ''' <summary>Lets the interface thread handle its messages and timers for the given time.</summary>
+    ''' <summary>
+    ''' Lets the interface thread handle its messages and timers for the given time, in a modal
+    ''' loop as the program's own (DoEvents under Mono never returns while a timer's work
+    ''' outlasts its interval).
+    ''' </summary>
     Public Sub Esperar(milisegundos As Integer)
-        Dim fin = Date.Now.AddMilliseconds(milisegundos)
-        Do
-            Application.DoEvents()
-            Thread.Sleep(5)
-        Loop While Date.Now < fin
+        Using espera As New Form With {.ShowInTaskbar = False, .StartPosition = FormStartPosition.Manual, .Location = New Point(-200, -200), .Size = New Size(1, 1)}
+            Dim reloj As New System.Windows.Forms.Timer With {.Interval = milisegundos}
+            AddHandler reloj.Tick, Sub() espera.Close()
+            AddHandler espera.Shown, Sub() reloj.Start()
+            espera.ShowDialog()
+            reloj.Dispose()
+        End Using
     End Sub
 
     ''' <summary>A click as the user makes it, on a control or on a ribbon item's control.</summary>
@@ -102,7 +109,11 @@ Public Module Interfaz
     ''' </summary>
     Public Function Responder(respuesta As DialogResult) As List(Of String)
         Dim textos As New List(Of String)
+        For Each anterior In respuestas
+            anterior.Dispose()
+        Next
         Dim reloj As New System.Windows.Forms.Timer With {.Interval = 50}
+        respuestas.Add(reloj)
         AddHandler reloj.Tick, Sub()
                                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(v) v.GetType().Name = "MessageBoxForm").ToList()
                                        textos.Add(f.Text)

@@ -6,6 +6,7 @@ Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
 Imports System.IO
 Imports System.Runtime.InteropServices
+Imports System.Threading.Tasks
 Imports System.Xml
 Imports Emgu.CV.CvEnum
 Imports Emgu.CV.Structure
@@ -24,7 +25,7 @@ Namespace Emgu.CV
             Using g = Graphics.FromImage(mapa)
                 g.DrawImage(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
             End Using
-            If GetType(TColor) Is GetType(Gray) Then mapa = DesdeGrises(Grises(mapa))
+            If GetType(TColor) Is GetType(Gray) Then mapa = DesdeGrises(Grises(mapa), bmp.Width, bmp.Height)
         End Sub
 
         Private Sub New(bmp As Bitmap, propio As Boolean)
@@ -65,35 +66,35 @@ Namespace Emgu.CV
         ''' <summary>Runs the cascade over the image; index 0 of the result holds the objects found.</summary>
         Public Function DetectHaarCascade(haarObj As HaarCascade, scaleFactor As Double, minNeighbors As Integer,
                                           flag As HAAR_DETECTION_TYPE, minSize As Size) As MCvAvgComp()()
-            Return New MCvAvgComp()() {haarObj.Detectar(Grises(mapa), scaleFactor, minNeighbors, minSize)}
+            Return New MCvAvgComp()() {haarObj.Detectar(Grises(mapa), mapa.Width, mapa.Height, scaleFactor, minNeighbors, minSize)}
         End Function
 
-        Friend Shared Function Grises(bmp As Bitmap) As Byte(,)
+        ''' <summary>The luminance of each pixel, row after row.</summary>
+        Friend Shared Function Grises(bmp As Bitmap) As Byte()
             Dim datos = bmp.LockBits(New Rectangle(0, 0, bmp.Width, bmp.Height), ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
             Dim bytes(datos.Stride * bmp.Height - 1) As Byte
             Marshal.Copy(datos.Scan0, bytes, 0, bytes.Length)
             bmp.UnlockBits(datos)
-            Dim gris(bmp.Height - 1, bmp.Width - 1) As Byte
+            Dim gris(bmp.Width * bmp.Height - 1) As Byte
             For y = 0 To bmp.Height - 1
                 For x = 0 To bmp.Width - 1
                     Dim p = y * datos.Stride + x * 3
-                    gris(y, x) = CByte(Math.Min(255, Math.Round(0.114 * bytes(p) + 0.587 * bytes(p + 1) + 0.299 * bytes(p + 2))))
+                    gris(y * bmp.Width + x) = CByte((114 * bytes(p) + 587 * bytes(p + 1) + 299 * bytes(p + 2) + 500) \ 1000)
                 Next
             Next
             Return gris
         End Function
 
-        Private Shared Function DesdeGrises(gris As Byte(,)) As Bitmap
-            Dim alto = gris.GetLength(0), ancho = gris.GetLength(1)
+        Private Shared Function DesdeGrises(gris As Byte(), ancho As Integer, alto As Integer) As Bitmap
             Dim bmp As New Bitmap(ancho, alto, PixelFormat.Format24bppRgb)
             Dim datos = bmp.LockBits(New Rectangle(0, 0, ancho, alto), ImageLockMode.WriteOnly, PixelFormat.Format24bppRgb)
             Dim bytes(datos.Stride * alto - 1) As Byte
             For y = 0 To alto - 1
                 For x = 0 To ancho - 1
                     Dim p = y * datos.Stride + x * 3
-                    bytes(p) = gris(y, x)
-                    bytes(p + 1) = gris(y, x)
-                    bytes(p + 2) = gris(y, x)
+                    bytes(p) = gris(y * ancho + x)
+                    bytes(p + 1) = bytes(p)
+                    bytes(p + 2) = bytes(p)
                 Next
             Next
             Marshal.Copy(bytes, 0, datos.Scan0, bytes.Length)
@@ -108,26 +109,19 @@ Namespace Emgu.CV
     ''' feature values and grouping of the raw detections.
     ''' </summary>
     Public Class HaarCascade
-        Private Class Rasgo
-            Public Rects As Rectangle()
-            Public Pesos As Double()
-        End Class
-
-        Private Class Debil
-            Public Izquierda, Derecha, Rasgos As Integer()
-            Public Umbrales, Hojas As Double()
-        End Class
-
-        Private Class Etapa
-            Public Umbral As Double
-            Public Debiles As New List(Of Debil)
-        End Class
-
+        ' The cascade flattened into arrays: stages hold runs of weak classifiers, a weak classifier
+        ' a run of tree nodes and of leaves, a feature up to three weighted rectangles.
         Private ReadOnly ancho, alto As Integer
-        Private ReadOnly etapas As New List(Of Etapa)
-        Private ReadOnly rasgos As New List(Of Rasgo)
+        Private ReadOnly umbralEtapa, umbral, hojas, pesos As Double()
+        Private ReadOnly primerDebil, primerNodo, primeraHoja, izquierda, derecha, rasgo As Integer()
+        Private ReadOnly rects As Rectangle(), cuantos As Integer()
 
         Public Sub New(fileName As String)
+            Dim umbralEtapa As New List(Of Double), primerDebil As New List(Of Integer)
+            Dim primerNodo As New List(Of Integer), primeraHoja As New List(Of Integer)
+            Dim izquierda As New List(Of Integer), derecha As New List(Of Integer), rasgo As New List(Of Integer)
+            Dim umbral As New List(Of Double), hojas As New List(Of Double)
+            Dim rects As New List(Of Rectangle), pesos As New List(Of Double), cuantos As New List(Of Integer)
             Dim doc As New XmlDocument
             doc.Load(fileName)
             Dim cascada = doc.DocumentElement.FirstChild
@@ -136,37 +130,49 @@ Namespace Emgu.CV
             End While
             ancho = CInt(cascada("width").InnerText)
             alto = CInt(cascada("height").InnerText)
-            For Each e As XmlNode In cascada("stages").ChildNodes
-                If e.NodeType <> XmlNodeType.Element Then Continue For
-                Dim etapa As New Etapa With {.Umbral = Numero(e("stageThreshold").InnerText)}
-                For Each w As XmlNode In e("weakClassifiers").ChildNodes
-                    If w.NodeType <> XmlNodeType.Element Then Continue For
+            For Each e In Elementos(cascada("stages"))
+                umbralEtapa.Add(Numero(e("stageThreshold").InnerText))
+                primerDebil.Add(primerNodo.Count)
+                For Each w In Elementos(e("weakClassifiers"))
+                    primerNodo.Add(izquierda.Count)
+                    primeraHoja.Add(hojas.Count)
                     Dim nodos = Numeros(w("internalNodes").InnerText)
-                    Dim n = nodos.Length \ 4
-                    Dim d As New Debil With {.Izquierda = New Integer(n - 1) {}, .Derecha = New Integer(n - 1) {},
-                        .Rasgos = New Integer(n - 1) {}, .Umbrales = New Double(n - 1) {}, .Hojas = Numeros(w("leafValues").InnerText)}
-                    For i = 0 To n - 1
-                        d.Izquierda(i) = CInt(nodos(4 * i))
-                        d.Derecha(i) = CInt(nodos(4 * i + 1))
-                        d.Rasgos(i) = CInt(nodos(4 * i + 2))
-                        d.Umbrales(i) = nodos(4 * i + 3)
+                    For i = 0 To nodos.Length - 1 Step 4
+                        izquierda.Add(CInt(nodos(i)))
+                        derecha.Add(CInt(nodos(i + 1)))
+                        rasgo.Add(CInt(nodos(i + 2)))
+                        umbral.Add(nodos(i + 3))
                     Next
-                    etapa.Debiles.Add(d)
+                    hojas.AddRange(Numeros(w("leafValues").InnerText))
                 Next
-                etapas.Add(etapa)
             Next
-            For Each f As XmlNode In cascada("features").ChildNodes
-                If f.NodeType <> XmlNodeType.Element Then Continue For
-                Dim rects As New List(Of Rectangle), pesos As New List(Of Double)
-                For Each r As XmlNode In f("rects").ChildNodes
-                    If r.NodeType <> XmlNodeType.Element Then Continue For
-                    Dim v = Numeros(r.InnerText)
+            primerDebil.Add(primerNodo.Count)
+            For Each f In Elementos(cascada("features"))
+                Dim partes = Elementos(f("rects")).Select(Function(r) Numeros(r.InnerText)).ToList()
+                cuantos.Add(partes.Count)
+                For k = 0 To 2
+                    Dim v = If(k < partes.Count, partes(k), {0.0, 0, 0, 0, 0})
                     rects.Add(New Rectangle(CInt(v(0)), CInt(v(1)), CInt(v(2)), CInt(v(3))))
                     pesos.Add(v(4))
                 Next
-                rasgos.Add(New Rasgo With {.Rects = rects.ToArray(), .Pesos = pesos.ToArray()})
             Next
+            Me.umbralEtapa = umbralEtapa.ToArray()
+            Me.primerDebil = primerDebil.ToArray()
+            Me.primerNodo = primerNodo.ToArray()
+            Me.primeraHoja = primeraHoja.ToArray()
+            Me.izquierda = izquierda.ToArray()
+            Me.derecha = derecha.ToArray()
+            Me.rasgo = rasgo.ToArray()
+            Me.umbral = umbral.ToArray()
+            Me.hojas = hojas.ToArray()
+            Me.rects = rects.ToArray()
+            Me.pesos = pesos.ToArray()
+            Me.cuantos = cuantos.ToArray()
         End Sub
+
+        Private Shared Function Elementos(nodo As XmlNode) As IEnumerable(Of XmlNode)
+            Return nodo.ChildNodes.Cast(Of XmlNode)().Where(Function(n) n.NodeType = XmlNodeType.Element)
+        End Function
 
         Private Shared Function Numero(texto As String) As Double
             Return Double.Parse(texto.Trim(), Globalization.CultureInfo.InvariantCulture)
@@ -176,83 +182,116 @@ Namespace Emgu.CV
             Return texto.Split({" "c, vbLf(0), vbCr(0), vbTab(0)}, StringSplitOptions.RemoveEmptyEntries).Select(AddressOf Numero).ToArray()
         End Function
 
-        Friend Function Detectar(gris As Byte(,), scaleFactor As Double, minNeighbors As Integer, minSize As Size) As MCvAvgComp()
-            Dim altoImg = gris.GetLength(0), anchoImg = gris.GetLength(1)
-            Dim candidatos As New List(Of Rectangle)
+        ''' <summary>
+        ''' Slides the cascade's window over the image shrunk by 1, scaleFactor, scaleFactor²...
+        ''' and groups the windows that pass every stage.
+        ''' </summary>
+        Friend Function Detectar(gris As Byte(), anchoImg As Integer, altoImg As Integer, scaleFactor As Double, minNeighbors As Integer, minSize As Size) As MCvAvgComp()
+            Dim escalas As New List(Of Double)
             Dim escala = 1.0
             Do While anchoImg / escala >= ancho AndAlso altoImg / escala >= alto
-                If ancho * escala >= minSize.Width AndAlso alto * escala >= minSize.Height Then
-                    Dim w = CInt(Math.Floor(anchoImg / escala)), h = CInt(Math.Floor(altoImg / escala))
-                    Dim suma(h, w) As Long, cuadrados(h, w) As Double
-                    Integrales(Reducir(gris, w, h), suma, cuadrados)
-                    Dim paso = If(escala > 2, 1, 2)
-                    For y = 0 To h - alto Step paso
-                        For x = 0 To w - ancho Step paso
-                            If Acepta(suma, cuadrados, x, y) Then
-                                candidatos.Add(New Rectangle(CInt(Math.Round(x * escala)), CInt(Math.Round(y * escala)),
-                                                             CInt(Math.Round(ancho * escala)), CInt(Math.Round(alto * escala))))
-                            End If
-                        Next
-                    Next
-                End If
+                If ancho * escala >= minSize.Width AndAlso alto * escala >= minSize.Height Then escalas.Add(escala)
                 escala *= scaleFactor
             Loop
-            Return Agrupar(candidatos, minNeighbors, 0.2)
+            ' The scales are searched side by side on the processor's cores, as OpenCV does.
+            Dim porEscala(escalas.Count - 1) As List(Of Rectangle)
+            Parallel.For(0, escalas.Count, Sub(i) porEscala(i) = Buscar(gris, anchoImg, altoImg, escalas(i)))
+            Return Agrupar(porEscala.SelectMany(Function(l) l).ToList(), minNeighbors, 0.2)
         End Function
 
-        Private Shared Function Reducir(gris As Byte(,), w As Integer, h As Integer) As Byte(,)
-            Dim altoImg = gris.GetLength(0), anchoImg = gris.GetLength(1)
-            Dim salida(h - 1, w - 1) As Byte
-            Dim fx = anchoImg / w, fy = altoImg / h
+        Private Function Buscar(gris As Byte(), anchoImg As Integer, altoImg As Integer, escala As Double) As List(Of Rectangle)
+            Dim candidatos As New List(Of Rectangle)
+            Dim w = CInt(Math.Floor(anchoImg / escala)), h = CInt(Math.Floor(altoImg / escala)), paso = w + 1
+            Dim suma((w + 1) * (h + 1) - 1) As Integer, cuadrados((w + 1) * (h + 1) - 1) As Double
+            Integrales(Reducir(gris, anchoImg, altoImg, w, h), w, h, suma, cuadrados)
+            ' The rectangles' corners as offsets from the window's corner in the integral image.
+            Dim esquinas(rects.Length * 4 - 1) As Integer
+            For k = 0 To rects.Length - 1
+                Dim r = rects(k)
+                esquinas(4 * k) = r.Top * paso + r.Left
+                esquinas(4 * k + 1) = r.Top * paso + r.Right
+                esquinas(4 * k + 2) = r.Bottom * paso + r.Left
+                esquinas(4 * k + 3) = r.Bottom * paso + r.Right
+            Next
+            Dim salto = If(escala > 2, 1, 2)
+            For y = 0 To h - alto Step salto
+                For x = 0 To w - ancho Step salto
+                    If Acepta(suma, cuadrados, y * paso + x, paso, esquinas) Then
+                        candidatos.Add(New Rectangle(CInt(Math.Round(x * escala)), CInt(Math.Round(y * escala)),
+                                                     CInt(Math.Round(ancho * escala)), CInt(Math.Round(alto * escala))))
+                    End If
+                Next
+            Next
+            Return candidatos
+        End Function
+
+        Private Shared Function Reducir(gris As Byte(), anchoImg As Integer, altoImg As Integer, w As Integer, h As Integer) As Byte()
+            ' Bilinear, in fixed point with 8 bits for the fraction.
+            Dim salida(w * h - 1) As Byte
+            Dim columnas(w - 1) As Integer, pesosX(w - 1) As Integer
+            For x = 0 To w - 1
+                Dim sx = Math.Min(anchoImg - 1.0, Math.Max(0.0, (x + 0.5) * anchoImg / w - 0.5))
+                columnas(x) = Math.Min(anchoImg - 2, CInt(Math.Floor(sx)))
+                pesosX(x) = CInt((sx - columnas(x)) * 256)
+            Next
             For y = 0 To h - 1
-                Dim sy = Math.Min(altoImg - 1.0, Math.Max(0.0, (y + 0.5) * fy - 0.5))
-                Dim y0 = CInt(Math.Floor(sy)), y1 = Math.Min(altoImg - 1, y0 + 1), ay = sy - y0
+                Dim sy = Math.Min(altoImg - 1.0, Math.Max(0.0, (y + 0.5) * altoImg / h - 0.5))
+                Dim y0 = Math.Min(altoImg - 2, CInt(Math.Floor(sy))), ay = CInt((sy - y0) * 256)
+                Dim f0 = y0 * anchoImg, f1 = f0 + anchoImg
                 For x = 0 To w - 1
-                    Dim sx = Math.Min(anchoImg - 1.0, Math.Max(0.0, (x + 0.5) * fx - 0.5))
-                    Dim x0 = CInt(Math.Floor(sx)), x1 = Math.Min(anchoImg - 1, x0 + 1), ax = sx - x0
-                    Dim v = (gris(y0, x0) * (1 - ax) + gris(y0, x1) * ax) * (1 - ay) + (gris(y1, x0) * (1 - ax) + gris(y1, x1) * ax) * ay
-                    salida(y, x) = CByte(Math.Round(v))
+                    Dim c = columnas(x), ax = pesosX(x)
+                    Dim arriba = gris(f0 + c) * (256 - ax) + gris(f0 + c + 1) * ax
+                    Dim abajo = gris(f1 + c) * (256 - ax) + gris(f1 + c + 1) * ax
+                    salida(y * w + x) = CByte((arriba * (256 - ay) + abajo * ay + 32768) >> 16)
                 Next
             Next
             Return salida
         End Function
 
-        Private Shared Sub Integrales(gris As Byte(,), suma As Long(,), cuadrados As Double(,))
-            For y = 1 To gris.GetLength(0)
-                Dim fila As Long = 0, filaCuadrados As Double = 0
-                For x = 1 To gris.GetLength(1)
-                    Dim v As Long = gris(y - 1, x - 1)
+        Private Shared Sub Integrales(gris As Byte(), w As Integer, h As Integer, suma As Integer(), cuadrados As Double())
+            Dim paso = w + 1
+            For y = 1 To h
+                Dim fila = 0, filaCuadrados = 0.0
+                For x = 1 To w
+                    Dim v As Integer = gris((y - 1) * w + x - 1)
                     fila += v
                     filaCuadrados += v * v
-                    suma(y, x) = suma(y - 1, x) + fila
-                    cuadrados(y, x) = cuadrados(y - 1, x) + filaCuadrados
+                    suma(y * paso + x) = suma((y - 1) * paso + x) + fila
+                    cuadrados(y * paso + x) = cuadrados((y - 1) * paso + x) + filaCuadrados
                 Next
             Next
         End Sub
 
-        Private Function Acepta(suma As Long(,), cuadrados As Double(,), x As Integer, y As Integer) As Boolean
-            ' Normalised by the standard deviation of the window less a one pixel border.
+        Private Function Acepta(suma As Integer(), cuadrados As Double(), b As Integer, paso As Integer, esquinas As Integer()) As Boolean
+            ' Feature values are divided by the spread of the window less a one pixel border.
+            Dim a0 = b + paso + 1, a1 = b + paso + ancho - 1, a2 = b + (alto - 1) * paso + 1, a3 = b + (alto - 1) * paso + ancho - 1
             Dim n = (ancho - 2) * (alto - 2)
-            Dim s = CDbl(suma(y + alto - 1, x + ancho - 1) + suma(y + 1, x + 1) - suma(y + 1, x + ancho - 1) - suma(y + alto - 1, x + 1))
-            Dim q = cuadrados(y + alto - 1, x + ancho - 1) + cuadrados(y + 1, x + 1) - cuadrados(y + 1, x + ancho - 1) - cuadrados(y + alto - 1, x + 1)
-            Dim nf = n * q - s * s
+            Dim s As Double = suma(a3) - suma(a1) - suma(a2) + suma(a0)
+            Dim nf = n * (cuadrados(a3) - cuadrados(a1) - cuadrados(a2) + cuadrados(a0)) - s * s
             nf = If(nf > 0, Math.Sqrt(nf), 1.0)
-            For Each etapa In etapas
+            Dim umbralEtapa = Me.umbralEtapa, primerDebil = Me.primerDebil, primerNodo = Me.primerNodo, primeraHoja = Me.primeraHoja
+            Dim izquierda = Me.izquierda, derecha = Me.derecha, rasgo = Me.rasgo, umbral = Me.umbral, hojas = Me.hojas
+            Dim pesos = Me.pesos, cuantos = Me.cuantos
+            For etapa = 0 To umbralEtapa.Length - 1
                 Dim total = 0.0
-                For Each d In etapa.Debiles
-                    Dim i = 0
+                For d = primerDebil(etapa) To primerDebil(etapa + 1) - 1
+                    Dim nodo = primerNodo(d)
                     Do
-                        Dim f = rasgos(d.Rasgos(i))
-                        Dim valor = 0.0
-                        For k = 0 To f.Rects.Length - 1
-                            Dim r = f.Rects(k)
-                            valor += f.Pesos(k) * (suma(y + r.Bottom, x + r.Right) + suma(y + r.Top, x + r.Left) - suma(y + r.Top, x + r.Right) - suma(y + r.Bottom, x + r.Left))
-                        Next
-                        i = If(valor / nf < d.Umbrales(i), d.Izquierda(i), d.Derecha(i))
-                    Loop While i > 0
-                    total += d.Hojas(-i)
+                        Dim f = rasgo(nodo), k = 3 * f, e = 12 * f
+                        Dim valor = pesos(k) * (suma(b + esquinas(e + 3)) - suma(b + esquinas(e + 1)) - suma(b + esquinas(e + 2)) + suma(b + esquinas(e))) +
+                                    pesos(k + 1) * (suma(b + esquinas(e + 7)) - suma(b + esquinas(e + 5)) - suma(b + esquinas(e + 6)) + suma(b + esquinas(e + 4)))
+                        If cuantos(f) > 2 Then
+                            valor += pesos(k + 2) * (suma(b + esquinas(e + 11)) - suma(b + esquinas(e + 9)) - suma(b + esquinas(e + 10)) + suma(b + esquinas(e + 8)))
+                        End If
+                        Dim siguiente = If(valor < umbral(nodo) * nf, izquierda(nodo), derecha(nodo))
+                        If siguiente <= 0 Then
+                            total += hojas(primeraHoja(d) - siguiente)
+                            Exit Do
+                        End If
+                        nodo = primerNodo(d) + siguiente
+                    Loop
                 Next
-                If total < etapa.Umbral Then Return False
+                If total < umbralEtapa(etapa) Then Return False
             Next
             Return True
         End Function
@@ -363,7 +402,7 @@ Namespace Emgu.CV
         End Function
 
         Private Shared Function Vector(img As Image(Of Gray, Byte)) As Double()
-            Return Image(Of Gray, Byte).Grises(img.Bitmap).Cast(Of Byte)().Select(Function(b) CDbl(b)).ToArray()
+            Return Image(Of Gray, Byte).Grises(img.Bitmap).Select(Function(b) CDbl(b)).ToArray()
         End Function
 
         Private Shared Function Producto(a As Double(), b As Double()) As Double
