@@ -84,6 +84,29 @@ Public Class CarasTests
     End Sub
 
     <Fact>
+    Public Sub AjusteFacialMueveLasMuestrasYAbreLaVentana()
+        Dim guardadas As New Dictionary(Of String, Byte())
+        For Each n In {"0", "1"}
+            Foto(If(n = "0", "cara.jpg", "mascarilla.jpg")).Save(IO.Path.Combine(caras, "mascarillacara" & n & ".bmp"), Imaging.ImageFormat.Bmp)
+            guardadas("cara" & n & ".bmp") = IO.File.ReadAllBytes(IO.Path.Combine(caras, "mascarillacara" & n & ".bmp"))
+        Next
+        EnLaInterfaz(Sub()
+                         Dim e = Principal()
+                         Dim preguntas = Responder(DialogResult.Yes, DialogResult.OK)
+                         Pulsar(e.KopcionesFace)
+                         Assert.Equal(2, preguntas.Count)
+                         For Each f In guardadas.Keys
+                             Assert.Equal(guardadas(f), IO.File.ReadAllBytes(IO.Path.Combine(caras, f)))
+                         Next
+                         Assert.Empty(IO.Directory.GetFiles(caras, "mascarilla*"))
+                         Dim ventana = Coronavirus.My.MyProject.Forms.frmCaras
+                         Assert.True(ventana.Visible)
+                         Assert.Equal(New Size(594, 374), ventana.Size)
+                         ventana.Dispose()
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ElProtectorCompruebaLaMascarillaConElReconocimiento()
         EnLaInterfaz(Sub()
                          Dim e = Principal()
@@ -93,7 +116,7 @@ Public Class CarasTests
                              Dim saver As New frmMain
                              saver.Show()
                              Dim avisos = Responder(DialogResult.OK)
-                             GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(saver, {New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0)})
+                             Provocar(saver, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
                              Assert.True(saver.IsDisposed)
                              Assert.Equal(If(caso = "SIN Mascarilla", {"AVISO SEGURIDAD"}, {}), avisos)
                          Next

@@ -9,6 +9,27 @@ Public Class EntradaTests
     End Sub
 
     <Fact>
+    Public Sub ElInicioMuestraLaCintaConSusPestanasYBotones()
+        EnLaInterfaz(Sub()
+                         Dim e = Principal()
+                         Assert.True(e.Visible)
+                         Assert.Equal({"Principal", "Opciones", "Ayuda"}, e.KryptonRibbon1.RibbonTabs.Select(Function(t) t.Text))
+                         Dim pestana = Function(item As Object)
+                                           Dim c = Vista(item)
+                                           While Not TypeOf c Is TabPage
+                                               c = c.Parent
+                                           End While
+                                           Return c.Text
+                                       End Function
+                         Assert.Equal("Principal", pestana(e.KryptonRibbonGroupButton1))
+                         Assert.Equal("Opciones", pestana(e.Ctiempoestablecido))
+                         Assert.Equal("Ayuda", pestana(e.Hayuda))
+                         Assert.Same(e, Vista(e.Hayuda).FindForm())
+                         Assert.Contains("Ayuda sobre el programa", Vista(e.Hayuda).Text)
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ElInicioRestauraLasOpcionesGuardadas()
         EnLaInterfaz(Sub()
                          Dim e = Principal("EN;5;SI;SIWINDOW;MiniSI;40;FIN")
@@ -141,7 +162,7 @@ Public Class EntradaTests
     Public Sub ElIconoDeLaBandejaDevuelveLaVentana()
         EnLaInterfaz(Sub()
                          Dim e = Principal("ES;15;NO;NOWINDOW;MiniSI;100;FIN")
-                         GetType(NotifyIcon).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(e.NotifyIcon1, {EventArgs.Empty})
+                         Provocar(e.NotifyIcon1, "OnDoubleClick", EventArgs.Empty)
                          Esperar(300)
                          Assert.Equal(FormWindowState.Normal, e.WindowState)
                      End Sub)

@@ -104,24 +104,30 @@ Public Module Interfaz
     End Function
 
     ''' <summary>
-    ''' Answers the next message box with the given button, as the user would; returns the
-    ''' texts of the boxes answered.
+    ''' Answers the next message boxes, one answer each in turn, as the user would; returns the
+    ''' titles of the boxes answered.
     ''' </summary>
-    Public Function Responder(respuesta As DialogResult) As List(Of String)
-        Dim textos As New List(Of String)
+    Public Function Responder(ParamArray respuesta As DialogResult()) As List(Of String)
         For Each anterior In respuestas
             anterior.Dispose()
         Next
+        Dim textos As New List(Of String)
         Dim reloj As New System.Windows.Forms.Timer With {.Interval = 50}
         respuestas.Add(reloj)
         AddHandler reloj.Tick, Sub()
                                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(v) v.GetType().Name = "MessageBoxForm").ToList()
+                                       f.DialogResult = respuesta(textos.Count)
                                        textos.Add(f.Text)
-                                       f.DialogResult = respuesta
-                                       reloj.Stop()
+                                       If textos.Count = respuesta.Length Then reloj.Stop()
                                    Next
                                End Sub
         reloj.Start()
         Return textos
     End Function
+
+    ''' <summary>Raises one of a control's own events, as Windows Forms does (OnMouseMove, OnPaint...).</summary>
+    Public Sub Provocar(objeto As Object, evento As String, argumentos As EventArgs)
+        Dim metodo = objeto.GetType().GetMethod(evento, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {argumentos.GetType()}, Nothing)
+        metodo.Invoke(objeto, {argumentos})
+    End Sub
 End Module
