@@ -156,6 +156,14 @@ Public Class EntradaTests
             Threading.Thread.Sleep(50)
         End While
         Assert.Equal("https://www.who.int/es/emergencies/diseases/novel-coronavirus-2019", IO.File.ReadAllText(abierto).Trim())
+        IO.File.Delete(abierto)
+        EnLaInterfaz(Sub() GetType(Entrada).GetMethod("NavigateWebURL", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                         Invoke(Coronavirus.My.MyProject.Forms.Entrada, {"https://www.cdc.gov/", IO.Path.Combine(carpeta, "navegador")}))
+        espera.Restart()
+        While Not IO.File.Exists(abierto) AndAlso espera.ElapsedMilliseconds < 5000
+            Threading.Thread.Sleep(50)
+        End While
+        Assert.Equal("https://www.cdc.gov/", IO.File.ReadAllText(abierto).Trim())
     End Sub
 
     <Fact>

@@ -8,6 +8,7 @@ Public Class TrabajosTests
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.File.Delete(Programa("opciones.txt"))
         IO.File.Delete(Programa("imagenpro.png"))
+        IO.File.Delete(Programa("Aplauso.wav"))
     End Sub
 
     Private Shared Function Pintar(saver As frmMain) As Byte()
@@ -170,6 +171,17 @@ Public Class TrabajosTests
                          Assert.False(e.Kcreditos.Checked)
                          Pulsar(e.Hayuda)
                          Assert.False(e.Pcreditos.Visible)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ElMenuDeLaAplicacionAplaudeYDedica()
+        IO.File.Copy(IO.Path.Combine(Carpeta, "Aplauso.wav"), Programa("Aplauso.wav"), True)
+        EnLaInterfaz(Sub()
+                         Dim e = Principal()
+                         Dim avisos = Responder(DialogResult.OK)
+                         Pulsar(GetType(ComponentFactory.Krypton.Ribbon.RibbonAppButton).GetField("Boton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(e.KryptonRibbon1.RibbonAppButton))
+                         Assert.Equal({"GRACIAS"}, avisos)
                      End Sub)
     End Sub
 
