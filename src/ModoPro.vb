@@ -85,7 +85,7 @@ Public Class ModoPro
 
     Private Sub KryptonButton4_Click(sender As Object, e As EventArgs) Handles KryptonButton4.Click
         Try
-            Dim imagenpro = IO.Path.Combine(Application.StartupPath, "imagenpro.png")
+            Dim imagenpro = Application.StartupPath + "\imagenpro.png"
             ' The preview is cleared even when no saved file exists, but the confirmation only
             ' appears when one was deleted.
             PictureBox1.Image = Nothing

@@ -111,14 +111,15 @@ Public Class CarasTests
         EnLaInterfaz(Sub()
                          Dim e = Principal()
                          e.Kreconocimiento.Checked = True
-                         For Each caso In {"Con Mascarilla", "SIN Mascarilla"}
+                         For Each caso In {"Con Mascarilla", "SIN Mascarilla", "WITHOUT Mask"}
+                             ingles = If(caso = "WITHOUT Mask", "SI", Nothing)
                              Coronavirus.My.MyProject.Forms.frmCaras.LConMascarilla.Text = caso
                              Dim saver As New frmMain
                              saver.Show()
                              Dim avisos = Responder(DialogResult.OK)
                              Provocar(saver, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
                              Assert.True(saver.IsDisposed)
-                             Assert.Equal(If(caso = "SIN Mascarilla", {"AVISO SEGURIDAD"}, {}), avisos)
+                             Assert.Equal(If(caso = "Con Mascarilla", {}, If(ingles = "SI", {"SAFETY NOTICE"}, {"AVISO SEGURIDAD"})), avisos)
                          Next
                      End Sub)
     End Sub
