@@ -304,7 +304,7 @@ Public Class frmCaras
             End If
             ' Re-runs the load steps. The staged photos move into place now, hecho returns to 0
             ' and a new capture is opened.
-            frmCaras_Load(e, sender)
+            frmCaras_Load(sender, e)
         Catch ex As System.Exception
             tmr_deteccion.Start()
         End Try

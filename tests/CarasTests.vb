@@ -71,6 +71,11 @@ Public Class CarasTests
                          Esperar(1500)
                          Assert.Equal("SIN Mascarilla", f.LConMascarilla.Text)
                          Assert.NotNull(f.pic_rostroV.Image)
+                         ' Saved as the sample with a mask, the face is named so once the window reloads.
+                         Pulsar(f.KryptonButton2)
+                         Esperar(1000)
+                         Assert.Empty(IO.Directory.GetFiles(caras, "mascarilla*"))
+                         Assert.Equal("Con Mascarilla", f.LConMascarilla.Text)
                          Pulsar(f.KryptonButton1)
                          Dim guardada = IO.Path.Combine(caras, "mascarillacara0.bmp")
                          Assert.True(IO.File.Exists(guardada))
