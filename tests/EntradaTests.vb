@@ -151,19 +151,18 @@ Public Class EntradaTests
                          Pulsar(e.KryptonRibbonGroupButton6)
                          Assert.Equal({"Enlace externo"}, preguntas)
                      End Sub)
-        Dim espera = Stopwatch.StartNew()
-        While Not IO.File.Exists(abierto) AndAlso espera.ElapsedMilliseconds < 5000
-            Threading.Thread.Sleep(50)
-        End While
-        Assert.Equal("https://www.who.int/es/emergencies/diseases/novel-coronavirus-2019", IO.File.ReadAllText(abierto).Trim())
+        Dim abiertaLaPagina = Function()
+                                  Dim espera = Stopwatch.StartNew()
+                                  While Not IO.File.Exists(abierto) AndAlso espera.ElapsedMilliseconds < 5000
+                                      Threading.Thread.Sleep(50)
+                                  End While
+                                  Return IO.File.ReadAllText(abierto).Trim()
+                              End Function
+        Assert.Equal("https://www.who.int/es/emergencies/diseases/novel-coronavirus-2019", abiertaLaPagina())
         IO.File.Delete(abierto)
         EnLaInterfaz(Sub() GetType(Entrada).GetMethod("NavigateWebURL", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
                          Invoke(Coronavirus.My.MyProject.Forms.Entrada, {"https://www.cdc.gov/", IO.Path.Combine(carpeta, "navegador")}))
-        espera.Restart()
-        While Not IO.File.Exists(abierto) AndAlso espera.ElapsedMilliseconds < 5000
-            Threading.Thread.Sleep(50)
-        End While
-        Assert.Equal("https://www.cdc.gov/", IO.File.ReadAllText(abierto).Trim())
+        Assert.Equal("https://www.cdc.gov/", abiertaLaPagina())
     End Sub
 
     <Fact>
