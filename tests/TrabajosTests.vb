@@ -95,25 +95,52 @@ Public Class TrabajosTests
                      End Sub)
     End Sub
 
+    ''' <summary>The overlay as the idle timer shows it, with its move count at zero.</summary>
+    Private Shared Function Protector(e As Entrada) As frmMain
+        Dim saver As New frmMain
+        saver.Show()
+        Esperar(200)
+        ' The pointer's own moves over the new window are left out of the count.
+        GetType(frmMain).GetField("gTolerance", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(saver, 0)
+        mostrado = 1
+        tiempo = 99
+        e.TimerActivacion.Enabled = False
+        e.Timer1.Enabled = True
+        Return saver
+    End Function
+
+    Private Shared Sub Mover(saver As frmMain, veces As Integer)
+        For i = 1 To veces
+            Provocar(saver, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, i, i, 0))
+        Next
+    End Sub
+
     <Fact>
     Public Sub MasDeDiezMovimientosEnUnSegundoCierranElProtector()
         EnLaInterfaz(Sub()
                          Dim e = Principal()
-                         Dim saver As New frmMain
-                         saver.Show()
-                         Esperar(200)
-                         ' The pointer's own moves over the new window are left out of the count.
-                         GetType(frmMain).GetField("gTolerance", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(saver, 0)
-                         mostrado = 1
-                         tiempo = 99
-                         e.TimerActivacion.Enabled = False
-                         e.Timer1.Enabled = True
-                         For i = 1 To 10
-                             Provocar(saver, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, i, i, 0))
-                         Next
+                         Dim saver = Protector(e)
+                         Mover(saver, 10)
                          Assert.False(saver.IsDisposed)
-                         Provocar(saver, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 11, 11, 0))
+                         Mover(saver, 1)
                          Assert.True(saver.IsDisposed)
+                         Assert.False(e.Timer1.Enabled)
+                         Assert.True(e.TimerActivacion.Enabled)
+                         Assert.Equal(0, tiempo)
+                         Assert.Equal(0, mostrado)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AlRegresarBloqueaUnaVezYElProgramaSigue()
+        EnLaInterfaz(Sub()
+                         Dim e = Principal("ES;15;SI;NOWINDOW;MiniNO;100;FIN")
+                         Assert.True(e.Kbloquear.Checked)
+                         Dim saver = Protector(e)
+                         Mover(saver, 11)
+                         Assert.True(saver.IsDisposed)
+                         Assert.False(e.Kbloquear.Checked)
+                         Assert.Equal(1, contadorbloqueo)
                          Assert.False(e.Timer1.Enabled)
                          Assert.True(e.TimerActivacion.Enabled)
                          Assert.Equal(0, tiempo)
