@@ -195,6 +195,8 @@ Namespace ComponentFactory.Krypton.Ribbon
         Inherits KryptonRibbonGroupItem
         Protected Sub New(control As Control)
             MyBase.New(control)
+            ' Columns sit close together so that a tab's groups fit the ribbon's width.
+            control.Margin = New Padding(1, 3, 1, 3)
         End Sub
     End Class
 

@@ -47,6 +47,21 @@ Namespace ComponentFactory.Krypton.Toolkit
         Inherits Form
         Public Property PaletteMode As PaletteMode
         Public Property GroupBackStyle As PaletteBackStyle
+
+        ''' <summary>
+        ''' As Windows Forms does, the minimum and maximum sizes grow with the form when it scales its
+        ''' controls (AutoScaleMode Font), so that a fixed-size window keeps room for all of them.
+        ''' </summary>
+        Protected Overrides Sub ScaleControl(factor As SizeF, specified As BoundsSpecified)
+            Dim menor = MinimumSize, mayor = MaximumSize
+            MinimumSize = Size.Empty
+            MaximumSize = Size.Empty
+            MyBase.ScaleControl(factor, specified)
+            Dim marco = Size - ClientSize
+            Dim escalar = Function(medida As Size) If(medida.IsEmpty, medida, New Size(CInt((medida.Width - marco.Width) * factor.Width) + marco.Width, CInt((medida.Height - marco.Height) * factor.Height) + marco.Height))
+            MaximumSize = escalar(mayor)
+            MinimumSize = escalar(menor)
+        End Sub
     End Class
 
     Public Class KryptonContextMenu
@@ -92,6 +107,9 @@ Namespace ComponentFactory.Krypton.Toolkit
         Public Sub New()
             Values = New ButtonValues(Me)
             TextImageRelation = TextImageRelation.ImageBeforeText
+            ' Krypton draws from its own palette, not from the form's colours.
+            BackColor = SystemColors.Control
+            ForeColor = SystemColors.ControlText
         End Sub
         Public ReadOnly Property Values As ButtonValues
         Public Property PaletteMode As PaletteMode
@@ -118,6 +136,10 @@ Namespace ComponentFactory.Krypton.Toolkit
 
     Public Class KryptonListBox
         Inherits ListBox
+        Public Sub New()
+            BackColor = SystemColors.Window
+            ForeColor = SystemColors.WindowText
+        End Sub
         Public Property PaletteMode As PaletteMode
         Public Property BackStyle As PaletteBackStyle
         Public Shadows Property BorderStyle As PaletteBorderStyle
