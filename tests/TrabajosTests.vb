@@ -109,6 +109,14 @@ Public Class TrabajosTests
         Return saver
     End Function
 
+    ''' <summary>After the overlay closes: the saver's timer is off, the idle count starts again.</summary>
+    Private Shared Sub Reanudado(e As Entrada)
+        Assert.False(e.Timer1.Enabled)
+        Assert.True(e.TimerActivacion.Enabled)
+        Assert.Equal(0, tiempo)
+        Assert.Equal(0, mostrado)
+    End Sub
+
     Private Shared Sub Mover(saver As frmMain, veces As Integer)
         For i = 1 To veces
             Provocar(saver, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, i, i, 0))
@@ -124,10 +132,7 @@ Public Class TrabajosTests
                          Assert.False(saver.IsDisposed)
                          Mover(saver, 1)
                          Assert.True(saver.IsDisposed)
-                         Assert.False(e.Timer1.Enabled)
-                         Assert.True(e.TimerActivacion.Enabled)
-                         Assert.Equal(0, tiempo)
-                         Assert.Equal(0, mostrado)
+                         Reanudado(e)
                      End Sub)
     End Sub
 
@@ -141,10 +146,7 @@ Public Class TrabajosTests
                          Assert.True(saver.IsDisposed)
                          Assert.False(e.Kbloquear.Checked)
                          Assert.Equal(1, contadorbloqueo)
-                         Assert.False(e.Timer1.Enabled)
-                         Assert.True(e.TimerActivacion.Enabled)
-                         Assert.Equal(0, tiempo)
-                         Assert.Equal(0, mostrado)
+                         Reanudado(e)
                      End Sub)
     End Sub
 
@@ -161,9 +163,7 @@ Public Class TrabajosTests
                          Provocar(saver, "OnKeyDown", New KeyEventArgs(Keys.A))
                          Assert.True(saver.IsDisposed)
                          Assert.Equal({"APLICA MEDIDAS SEGURAS"}, avisos)
-                         Assert.True(e.TimerActivacion.Enabled)
-                         Assert.Equal(0, tiempo)
-                         Assert.Equal(0, mostrado)
+                         Reanudado(e)
                      End Sub)
     End Sub
 
