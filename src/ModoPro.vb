@@ -42,7 +42,8 @@ Public Class ModoPro
             End If
             OpenFileDialog1.InitialDirectory = "c:\users\"
             OpenFileDialog1.Filter = "JPEG|*.jpg|GIF (transparente)|*.gif|PNG|*.png|Bitmap|*.bmp"
-            OpenFileDialog1.ShowDialog()
+            ' A cancelled dialog keeps the image shown so far.
+            If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
             ' Loads from the chosen file path; nothing is written to disk until the save button.
             PictureBox1.ImageLocation = OpenFileDialog1.FileName.ToString()
             PictureBox1.Visible = True

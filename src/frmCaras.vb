@@ -115,6 +115,7 @@ Public Class frmCaras
             tmr_deteccion.Interval = 50
             tmr_deteccion.Start()
         Else
+            If Pic_visor.Image Is Nothing Then Pic_visor.Image = New Bitmap(Pic_visor.Width, Pic_visor.Height)
             fg = Graphics.FromImage(Pic_visor.Image)
             fg.DrawString("Sin señal", New Font("Lucida console", 10), Brushes.DarkBlue, pointPosition)
         End If
@@ -200,8 +201,11 @@ Public Class frmCaras
 
                             ' The name goes 11 pixels above the box and the coordinates inside its
                             ' top edge.
-                            dg.DrawString(nombre, New Font("lucida console", 9), Brushes.AliceBlue, New Point(.X, .Y - 11))
-                            dg.DrawString("X:" & .X & " Y:" & .Y, New Font("Lucida console", 9), Brushes.AliceBlue, New PointF(.X, .Y))
+                            Dim letra As New Font("lucida console", 9)
+                            dg.DrawString(nombre, letra, Brushes.AliceBlue, New Point(.X, .Y - 11))
+                            dg.DrawString("X:" & .X & " Y:" & .Y, letra, Brushes.AliceBlue, New PointF(.X, .Y))
+                            letra.Dispose()
+                            dg.Dispose()
                         End With
                     Catch ex As System.Exception
                     End Try
@@ -269,7 +273,8 @@ Public Class frmCaras
             End If
         Catch ex As System.Exception
             tmr_deteccion.Start()
-            KryptonButton1_Click(sender, e)
+            ' Tried once more; the retry's sender is Nothing, so a save that keeps failing ends here.
+            If sender IsNot Nothing Then KryptonButton1_Click(Nothing, e)
         End Try
 
     End Sub

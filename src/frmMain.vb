@@ -156,9 +156,9 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ' Bitmap.FromFile keeps imagenpro.png open while the image is in use, and it is
-                ' reloaded on every repaint.
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                ' Loaded once per overlay, from a copy in memory, so imagenpro.png is not kept
+                ' open and repaints add no new bitmaps.
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ' The picture's top edge sits 100 px below the vertical centre, centred
                 ' horizontally. At 1920x1080 with the 400x300 designer size, that is (760, 640).
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
@@ -169,7 +169,7 @@ Public Class frmMain
         End If
 
 
-        If ancho <= 1024 Then
+        If ancho <= 1024 And ancho <> 800 Then
             ' At 1024 the box spans x 100 to 1000, leaving 24 px on the right.
             Dim center_texto = New Rectangle(100, (alto / 2 - 50), 900, (alto / 2 - 50))
             e.Graphics.DrawRectangle(boligrafo2, center_texto)  'Border
@@ -179,7 +179,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -197,7 +197,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 80))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -213,7 +213,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -229,7 +229,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -246,7 +246,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -262,7 +262,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -283,7 +283,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -299,7 +299,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -315,7 +315,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -332,7 +332,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -348,7 +348,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -365,7 +365,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -382,7 +382,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -399,7 +399,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -415,7 +415,7 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
@@ -431,14 +431,18 @@ Public Class frmMain
             PictureBox1.Location = New System.Drawing.Point(CInt(ancho / 2 - PictureBox1.Width / 2), CInt(alto / 2 - PictureBox1.Height - 100))
 
             If System.IO.File.Exists(imagenes) Then
-                ImagenPro.Image = System.Drawing.Bitmap.FromFile(imagenes)
+                If ImagenPro.Image Is Nothing Then ImagenPro.Image = System.Drawing.Bitmap.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagenes)))
                 ImagenPro.Location = New System.Drawing.Point(CInt(ancho / 2 - ImagenPro.Width / 2), CInt(alto / 2 + 100))
                 ImagenPro.Visible = True
                 ImagenPro.SendToBack()
             End If
         End If
 
-
+        Fuente.Dispose()
+        Fuentepeq.Dispose()
+        pincel2.Dispose()
+        stringFormat.Dispose()
+        boligrafo2.Dispose()
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick

@@ -10,8 +10,8 @@ Module reco_facial
 
     Public numLabels As Integer
     ''' <summary>
-    ''' Shared state: init_reco_facial leaves it at 2 and saveNewFace increments it to number the
-    ''' next face file.
+    ''' Shared state: init_reco_facial leaves it at 2 and saveNewFace counts on from it to the next
+    ''' face file not yet saved.
     ''' </summary>
     Dim I As Integer
 
@@ -41,8 +41,9 @@ Module reco_facial
                 Dim img_cara As String = IO.Path.Combine(path_face, "cara" & I & ".bmp")
                 ' New Bitmap throws when caraN.bmp is missing; nothing here catches it, and
                 ' faceReconize calls this outside its Try, so the exception reaches its caller.
-                Dim img As Bitmap = New Bitmap(img_cara)
-                datos(I) = New Image(Of Gray, Byte)(img)
+                Using img As Bitmap = New Bitmap(img_cara)
+                    datos(I) = New Image(Of Gray, Byte)(img)
+                End Using
                 'Cargamos la etiqueta
                 If I = 0 Then
                     If ingles = "SI" Then
@@ -103,10 +104,12 @@ Module reco_facial
     Public Sub saveNewFace(name As String, img As Bitmap)
 
         'Seleccionamos el número de cara
-        I = I + 1
+        Do
+            I = I + 1
+        Loop While File.Exists(IO.Path.Combine(path_face, "face" & I & ".bmp"))
 
         'Guardamos la imagen de la cara
-        frmCaras.pic_rostroV.Image.Save(path_face & "\face" & I & ".bmp")
+        img.Save(IO.Path.Combine(path_face, "face" & I & ".bmp"))
 
         'Guardamos los datos de entrenamiento
         guardarDatos()

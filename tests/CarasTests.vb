@@ -20,7 +20,7 @@ Public Class CarasTests
         For Each f In muestras.Keys
             IO.File.WriteAllBytes(IO.Path.Combine(caras, f), muestras(f))
         Next
-        For Each f In IO.Directory.GetFiles(caras, "mascarilla*")
+        For Each f In IO.Directory.GetFiles(caras, "mascarilla*").Concat(IO.Directory.GetFiles(caras, "face*"))
             IO.File.Delete(f)
         Next
         Environment.SetEnvironmentVariable("EMGU_CAMERA", Nothing)
@@ -56,6 +56,16 @@ Public Class CarasTests
         ingles = "SI"
         Assert.Equal("WITH mask", faceReconize(Foto("mascarilla.jpg")))
         ingles = Nothing
+        ' Each face saved after a recognition takes a file of its own, with the image it is given.
+        For Each nombre In {"cara.jpg", "mascarilla.jpg"}
+            faceReconize(Foto(nombre))
+            saveNewFace("SIN Mascarilla", Foto(nombre))
+        Next
+        Dim nuevas = IO.Directory.GetFiles(caras, "face*.bmp").OrderBy(Function(f) f).ToArray()
+        Assert.Equal(2, nuevas.Length)
+        Using guardada As New Bitmap(nuevas(1))
+            Assert.Equal(Foto("mascarilla.jpg").GetPixel(50, 50), guardada.GetPixel(50, 50))
+        End Using
     End Sub
 
     <Fact>
@@ -76,8 +86,13 @@ Public Class CarasTests
                          Esperar(1000)
                          Assert.Empty(IO.Directory.GetFiles(caras, "mascarilla*"))
                          Assert.Equal("Con Mascarilla", f.LConMascarilla.Text)
-                         Pulsar(f.KryptonButton1)
+                         ' A save that keeps failing, its file name taken by a folder, ends and detection goes on.
                          Dim guardada = IO.Path.Combine(caras, "mascarillacara0.bmp")
+                         IO.Directory.CreateDirectory(guardada)
+                         Pulsar(f.KryptonButton1)
+                         Assert.True(f.tmr_deteccion.Enabled)
+                         IO.Directory.Delete(guardada)
+                         Pulsar(f.KryptonButton1)
                          Assert.True(IO.File.Exists(guardada))
                          f.Dispose()
                          Coronavirus.My.MyProject.Forms.frmCaras.Show()
@@ -107,6 +122,17 @@ Public Class CarasTests
                          Dim ventana = Coronavirus.My.MyProject.Forms.frmCaras
                          Assert.True(ventana.Visible)
                          Assert.Equal(New Size(594, 374), ventana.Size)
+                         ' Opened again with no cara0.bmp, the staged samples still take their places.
+                         ventana.Hide()
+                         IO.File.Delete(IO.Path.Combine(caras, "cara0.bmp"))
+                         For Each f In guardadas.Keys
+                             IO.File.WriteAllBytes(IO.Path.Combine(caras, "mascarilla" & f), guardadas(f))
+                         Next
+                         preguntas = Responder(DialogResult.Yes)
+                         Pulsar(e.KopcionesFace)
+                         Assert.Equal(1, preguntas.Count)
+                         Assert.Equal(guardadas("cara0.bmp"), IO.File.ReadAllBytes(IO.Path.Combine(caras, "cara0.bmp")))
+                         Assert.Empty(IO.Directory.GetFiles(caras, "mascarilla*"))
                          ventana.Dispose()
                      End Sub)
     End Sub

@@ -245,6 +245,9 @@ Public Class TrabajosTests
                          Dim saver As New frmMain
                          saver.Show()
                          Pintar(saver)
+                         Dim mostrada = saver.ImagenPro.Image
+                         Pintar(saver)
+                         Assert.Same(mostrada, saver.ImagenPro.Image)
                          Assert.True(saver.ImagenPro.Visible)
                          Assert.Equal(Color.Red.ToArgb(), DirectCast(saver.ImagenPro.Image, Bitmap).GetPixel(20, 15).ToArgb())
                          saver.Close()
