@@ -153,7 +153,7 @@ Public Class EntradaTests
                      End Sub)
         Dim abiertaLaPagina = Function()
                                   Dim espera = Stopwatch.StartNew()
-                                  While Not IO.File.Exists(abierto) AndAlso espera.ElapsedMilliseconds < 5000
+                                  While (Not IO.File.Exists(abierto) OrElse New IO.FileInfo(abierto).Length = 0) AndAlso espera.ElapsedMilliseconds < 5000
                                       Threading.Thread.Sleep(50)
                                   End While
                                   Return IO.File.ReadAllText(abierto).Trim()
