@@ -79,7 +79,7 @@ Partial Public Class Entrada
         End Try
     End Sub
 
-    Private Sub KryptonRibbonGroupButton3_Click(sender As Object, e As EventArgs) Handles Kingles.Click
+    Private Sub Kingles_Click(sender As Object, e As EventArgs) Handles Kingles.Click
         Try
             ' Settings are written only when haentrado is 1. Otherwise the click just shows the
             ' restart notice.
@@ -205,7 +205,7 @@ Partial Public Class Entrada
 
     End Sub
 
-    Private Sub KryptonButton1_Click_1(sender As Object, e As EventArgs) Handles KryptonButton1.Click
+    Private Sub KryptonButton1_Click(sender As Object, e As EventArgs) Handles KryptonButton1.Click
         PanelAnadir.Visible = False
         ' Only an exactly empty box is skipped. Whitespace-only text and duplicates are added as
         ' new items.

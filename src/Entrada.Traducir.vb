@@ -95,7 +95,7 @@ Partial Public Class Entrada
 
 
     End Sub
-    Private Sub KryptonButton1_Click(sender As Object, e As EventArgs) Handles KryptonRibbonGroupButton1.Click
+    Private Sub KryptonRibbonGroupButton1_Click(sender As Object, e As EventArgs) Handles KryptonRibbonGroupButton1.Click
         ' Each click builds a new frmMain, so repeated clicks open separate windows. Show is not
         ' modal, so this handler returns at once.
         Dim sa As New frmMain
