@@ -88,7 +88,7 @@ Partial Public Class Entrada
                 ' "EN;" for this handler.
                 Kingles.Checked = True
                 KEspanol.Checked = False
-                Dim CADENATODA As String
+                Dim CADENAIDIOMA As String
                 Dim LISTADO() As String
                 Dim RUTAFILES As Object
                 RUTAFILES = Application.StartupPath & "\opciones.txt"
@@ -96,13 +96,13 @@ Partial Public Class Entrada
                 ' Catch then swallows it, so nothing is saved and the notice below is not shown
                 ' either.
                 LISTADO = System.IO.File.ReadAllLines(RUTAFILES)
-                CADENATODA = ""
+                CADENAIDIOMA = ""
 
                 If KEspanol.Checked = True Then
-                    CADENATODA = "ES;"
+                    CADENAIDIOMA = "ES;"
                 End If
                 If Kingles.Checked = True Then
-                    CADENATODA = "EN;"
+                    CADENAIDIOMA = "EN;"
                 End If
                 Dim CADENAMINI As String
                 If Tminimizar.Checked = True Then
@@ -124,7 +124,7 @@ Partial Public Class Entrada
                 Else
                     CADENAVENTANA = "NOWINDOW"
                 End If
-                LISTADO(0) = CADENATODA & Ctiempoestablecido.Value & ";" & CADENABLO & ";" & CADENAVENTANA & ";" & CADENAMINI & ";" & Kporcentaje.TrackBar.Value & ";" & "FIN"
+                LISTADO(0) = CADENAIDIOMA & Ctiempoestablecido.Value & ";" & CADENABLO & ";" & CADENAVENTANA & ";" & CADENAMINI & ";" & Kporcentaje.TrackBar.Value & ";" & "FIN"
                 System.IO.File.WriteAllLines(RUTAFILES, LISTADO)
             End If
 

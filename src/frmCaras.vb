@@ -40,28 +40,28 @@ Public Class frmCaras
 
     Private Sub borradoinicial()
         Try
-            Dim sCarpetaTemporal As String
-            Dim sNombreTemporal As String
+            Dim origen As String
+            Dim destino As String
 
             ' Moves each staged photo over its live name. The old file is deleted first because
             ' File.Move throws when the target exists. Any error is swallowed, so a failed move
             ' leaves the old photo in use.
-            sCarpetaTemporal = My.Application.Info.DirectoryPath & "\caras\" & "mascarillacara0.bmp"
-            sNombreTemporal = My.Application.Info.DirectoryPath & "\caras\" & "cara0.bmp"
+            origen = My.Application.Info.DirectoryPath & "\caras\" & "mascarillacara0.bmp"
+            destino = My.Application.Info.DirectoryPath & "\caras\" & "cara0.bmp"
 
-            If File.Exists(sCarpetaTemporal) Then
-                If File.Exists(sNombreTemporal) Then My.Computer.FileSystem.DeleteFile(sNombreTemporal) 'Elimina el existente para hacer el Move
-                System.IO.File.Move(sCarpetaTemporal, sNombreTemporal)
+            If File.Exists(origen) Then
+                If File.Exists(destino) Then My.Computer.FileSystem.DeleteFile(destino) 'Elimina el existente para hacer el Move
+                System.IO.File.Move(origen, destino)
             Else
             End If
 
 
-            sCarpetaTemporal = My.Application.Info.DirectoryPath & "\caras\" & "mascarillacara1.bmp"
-            sNombreTemporal = My.Application.Info.DirectoryPath & "\caras\" & "cara1.bmp"
+            origen = My.Application.Info.DirectoryPath & "\caras\" & "mascarillacara1.bmp"
+            destino = My.Application.Info.DirectoryPath & "\caras\" & "cara1.bmp"
 
-            If File.Exists(sCarpetaTemporal) Then
-                If File.Exists(sNombreTemporal) Then My.Computer.FileSystem.DeleteFile(sNombreTemporal) 'Elimina el existente para hacer el Move
-                System.IO.File.Move(sCarpetaTemporal, sNombreTemporal)
+            If File.Exists(origen) Then
+                If File.Exists(destino) Then My.Computer.FileSystem.DeleteFile(destino) 'Elimina el existente para hacer el Move
+                System.IO.File.Move(origen, destino)
             End If
 
         Catch ex As System.Exception
