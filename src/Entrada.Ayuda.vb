@@ -9,7 +9,6 @@ Partial Public Class Entrada
     Private Sub KryptonRibbonGroupButton9_Click(sender As Object, e As EventArgs) Handles KryptonRibbonGroupButton9.Click
         Try
             Dim RESULTADOS As String
-            Dim casita As String
             If ingles = "SI" Then
                 RESULTADOS = MsgBox("Do you want to open the website of the Spanish Ministry of Health?", MsgBoxStyle.YesNo, "External link")
             Else
@@ -17,10 +16,9 @@ Partial Public Class Entrada
             End If
             ' Only a Yes answer opens the page. No or closing the box does nothing.
             If RESULTADOS = vbYes Then
-                casita = "https://www.mscbs.gob.es/"
                 ' Any exception from opening the browser is swallowed by the Catch below, so a
                 ' failure shows no message.
-                NavigateWebURL(casita, "default")
+                NavigateWebURL("https://www.mscbs.gob.es/", "default")
             End If
         Catch ex As Exception
         End Try
@@ -30,15 +28,13 @@ Partial Public Class Entrada
     Private Sub KryptonRibbonGroupButton15_Click(sender As Object, e As EventArgs) Handles KryptonRibbonGroupButton15.Click
         Try
             Dim RESULTADOS As String
-            Dim casita As String
             If ingles = "SI" Then
                 RESULTADOS = MsgBox("Do you want to open the website of the European Center for Disease Prevention and Control?", MsgBoxStyle.YesNo, "External link")
             Else
                 RESULTADOS = MsgBox("¿ Desea abrir la web del European Centre for Disease Prevention and Control? ", MsgBoxStyle.YesNo, "Enlace externo")
             End If
             If RESULTADOS = vbYes Then
-                casita = "https://www.ecdc.europa.eu/en/covid-19-pandemic"
-                NavigateWebURL(casita, "default")
+                NavigateWebURL("https://www.ecdc.europa.eu/en/covid-19-pandemic", "default")
             End If
         Catch ex As Exception
         End Try
@@ -48,15 +44,13 @@ Partial Public Class Entrada
     Private Sub KryptonRibbonGroupButton16_Click(sender As Object, e As EventArgs) Handles KryptonRibbonGroupButton16.Click
         Try
             Dim RESULTADOS As String
-            Dim casita As String
             If ingles = "SI" Then
                 RESULTADOS = MsgBox("Do you want to open the website of the Center for Disease Prevention and Control? ", MsgBoxStyle.YesNo, "External link")
             Else
                 RESULTADOS = MsgBox("¿ Desea abrir la web del Centre for Disease Prevention and Control? ", MsgBoxStyle.YesNo, "Enlace externo")
             End If
             If RESULTADOS = vbYes Then
-                casita = "https://www.cdc.gov/coronavirus/2019-ncov/vaccines/index.html"
-                NavigateWebURL(casita, "default")
+                NavigateWebURL("https://www.cdc.gov/coronavirus/2019-ncov/vaccines/index.html", "default")
             End If
         Catch ex As Exception
         End Try
@@ -65,15 +59,13 @@ Partial Public Class Entrada
     Private Sub KryptonRibbonGroupButton17_Click(sender As Object, e As EventArgs) Handles KryptonRibbonGroupButton17.Click
         Try
             Dim RESULTADOS As String
-            Dim casita As String
             If ingles = "SI" Then
                 RESULTADOS = MsgBox("Do you want to open the European Vaccine website?", MsgBoxStyle.YesNo, "External link")
             Else
                 RESULTADOS = MsgBox("¿ Desea abrir la web Europea Sobre Vacunas? ", MsgBoxStyle.YesNo, "Enlace externo")
             End If
             If RESULTADOS = vbYes Then
-                casita = "https://ec.europa.eu/info/live-work-travel-eu/coronavirus-response/safe-covid-19-vaccines-europeans_en"
-                NavigateWebURL(casita, "default")
+                NavigateWebURL("https://ec.europa.eu/info/live-work-travel-eu/coronavirus-response/safe-covid-19-vaccines-europeans_en", "default")
             End If
         Catch ex As Exception
         End Try
@@ -504,7 +496,6 @@ Se posibilita la incorporación del logotipo de empresa, en varios formatos grá
     Private Sub KryptonRibbonGroupButton11_Click(sender As Object, e As EventArgs) Handles KryptonRibbonGroupButton11.Click
         Try
             Dim RESULTADOS As String
-            Dim casita As String
             If ingles = "SI" Then
                 ' The box title here reads RememberME Saver while the question names CoronaSaver.
                 ' Both strings are shown as written.
@@ -515,8 +506,7 @@ Se posibilita la incorporación del logotipo de empresa, en varios formatos grá
             If RESULTADOS = vbYes Then
                 ' The query values are already URL encoded, for example %20 for a space. Any edit
                 ' to item_name must keep that encoding.
-                casita = "https://www.paypal.com/cgi-bin/webscr?cmd=_donations&business=YOUR_PAYPAL_BUSINESS_ID&lc=ES&item_name=Mejora%20de%20RememberME&currency_code=EUR&bn=PP-DonationsBF%3abtn_donateCC_LG%2egif%3aNonHosted"
-                NavigateWebURL(casita, "default")
+                NavigateWebURL("https://www.paypal.com/cgi-bin/webscr?cmd=_donations&business=YOUR_PAYPAL_BUSINESS_ID&lc=ES&item_name=Mejora%20de%20RememberME&currency_code=EUR&bn=PP-DonationsBF%3abtn_donateCC_LG%2egif%3aNonHosted", "default")
 
             End If
         Catch ex As Exception
