@@ -7,9 +7,9 @@ Partial Public Class Entrada
     Private Sub traducir()
         ' The flag is a string, so English is recorded as the text "SI" rather than as a Boolean.
         ingles = "SI"
-        ' Chr(34) puts double quote marks around the sentence without having to double them inside
-        ' the literal.
-        Label1.Text = Chr(34) + "Remember, upon the conduct of each depends the fate of all." + Chr(34)
+        ' ControlChars.Quote puts double quote marks around the sentence without having to double
+        ' them inside the literal.
+        Label1.Text = ControlChars.Quote + "Remember, upon the conduct of each depends the fate of all." + ControlChars.Quote
         Label2.Text = "> Alexander The Great"
 
         KryptonRibbonTab2.Text = "Main"

@@ -45,7 +45,7 @@ Public Class ModoPro
             ' A cancelled dialog keeps the image shown so far.
             If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
             ' Loads from the chosen file path; nothing is written to disk until the save button.
-            PictureBox1.ImageLocation = OpenFileDialog1.FileName.ToString()
+            PictureBox1.ImageLocation = OpenFileDialog1.FileName
             PictureBox1.Visible = True
         Catch ex As Exception
 
@@ -55,8 +55,7 @@ Public Class ModoPro
 
     Private Sub KryptonButton3_Click(sender As Object, e As EventArgs) Handles KryptonButton3.Click
         Try
-            Dim imagenpro As String = ""
-            imagenpro = IO.Path.Combine(Application.StartupPath, "imagenpro.png")
+            Dim imagenpro As String = IO.Path.Combine(Application.StartupPath, "imagenpro.png")
             ' Always written as PNG under the same fixed name, whatever the source format,
             ' replacing any earlier image. With no image in PictureBox1, Save throws and the error
             ' message is shown.

@@ -71,7 +71,6 @@ Public Class frmCaras
     Private Sub frmCaras_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Me.Width = 594
-        hecho = 374
         borradoinicial()
         hecho = 0
 
@@ -127,13 +126,12 @@ Public Class frmCaras
     End Sub
 
     Function reconocer() As String
-        Dim originalbmp As Bitmap = imagen
         Dim recorta_bmp As New Bitmap(haar_w, haar_h)
 
         For y As Integer = 0 To haar_h - 1
             For x As Integer = 0 To haar_w - 1
                 ' One GetPixel/SetPixel call per pixel. A 100x100 face means 10,000 calls of each.
-                Dim c As Color = originalbmp.GetPixel(x + haar_x, y + haar_y)
+                Dim c As Color = imagen.GetPixel(x + haar_x, y + haar_y)
                 recorta_bmp.SetPixel(x, y, c)
             Next x
         Next y
@@ -236,8 +234,6 @@ Public Class frmCaras
     End Sub
 
     Public Sub SaveImageCopy(ByVal filename As String, ByVal image As Image)
-        Dim sFile As String
-        sFile = Path.Combine(My.Application.Info.DirectoryPath, filename)
         Dim bmp As New Bitmap(image.Width, image.Height)
         Dim g As Graphics = Graphics.FromImage(bmp)
         g.DrawImageUnscaled(image, Point.Empty)
