@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports Coronavirus
 
-''' <summary>The jobs whose code the first commit already holds: options, tips, overlay, reminder, help, pro mode.</summary>
+''' <summary>Options, tips, overlay, window reminder, help and pro mode.</summary>
 Public Class TrabajosTests
     Implements IDisposable
 
